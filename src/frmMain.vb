@@ -224,6 +224,7 @@ Public Class frmMain
     Private Sub cmdSave_Click(sender As System.Object, e As System.EventArgs) Handles cmdSave.Click
 
         If mbolEvents Then Exit Sub
+        If ChkFrom() = basComm.eRetCode.failed Then Exit Sub
         mbolEvents = True
         mbolSaveEvents = True
 
@@ -450,7 +451,6 @@ Public Class frmMain
     Private Sub txtVNC_DragDrop(sender As Object, e As DragEventArgs) Handles txtVNC.DragDrop
         Dim pathName() As String = CType(e.Data.GetData(DataFormats.FileDrop), String())
         Dim myFileAttributes As FileAttributes
-        myFileAttributes = File.GetAttributes("C:\")
 
         Dim strMsg As String = "フォルダは追加できません."
 
@@ -930,52 +930,52 @@ Continue_ReadLine:
             '表示領域とフォントのオブジェクトを渡してあげる 
             col.Width = g.MeasureString(pintW, Me.Font).Width
             '縦位置調整 
-            Me.objGrid.Columns(col.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+            Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
             '最初にメニュー名で列幅を設定する場合はここから追加設定する 
             Select Case col.Index
                 Case COL_NO
                     col.Width = g.MeasureString(pintW, Me.Font).Width * 1
-                    Me.objGrid.Columns(col.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+                    Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 Case COL_PLACE_NM
                     col.Width = g.MeasureString(pintW, Me.Font).Width * 5
-                    Me.objGrid.Columns(col.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+                    Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
                 Case COL_HOST_NM
                     col.Width = g.MeasureString(pintW, Me.Font).Width * 2
-                    Me.objGrid.Columns(col.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+                    Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
                 Case COL_TYPE_VNC
                     col.Width = g.MeasureString(pintW, Me.Font).Width * 1
                     col.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
-                    Me.objGrid.Columns(col.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+                    Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 Case COL_IPADDRESS
                     col.Width = g.MeasureString(pintW, Me.Font).Width * 2
-                    Me.objGrid.Columns(col.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+                    Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
                 Case COL_USER
                     col.Width = g.MeasureString(pintW, Me.Font).Width * 2
-                    Me.objGrid.Columns(col.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+                    Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
                 Case COL_SCREEN_W, COL_SCREEN_H
                     col.Width = g.MeasureString(pintW, Me.Font).Width * 2
-                    Me.objGrid.Columns(col.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+                    Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 Case COL_COLOR
                     col.Visible = pbolDebugMode
                     col.Width = g.MeasureString(pintW, Me.Font).Width * 2
-                    Me.objGrid.Columns(col.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+                    Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 Case COL_PASSWORD, COL_FILE_FULL, COL_MODE_COPY
                     col.Visible = pbolDebugMode
                     col.Width = g.MeasureString(pintW, Me.Font).Width * 2
-                    Me.objGrid.Columns(col.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+                    Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
                 Case COL_FILE_NM
                     col.Visible = pbolDebugMode
                     col.Width = g.MeasureString(pintW, Me.Font).Width * 3
-                    Me.objGrid.Columns(col.Index).CellTemplate.Style.Alignment = DataGridViewContentAlignment.MiddleLeft
+                    Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
             End Select
 
