@@ -461,7 +461,6 @@ Public Class frmMain
 
         If pathName.Length > 1 Then
             strMsg = "複数のファイルは追加できません."
-            MessageBox.Show(Me, strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Else
             myFileAttributes = File.GetAttributes(pathName(0))
 
