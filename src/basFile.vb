@@ -15,7 +15,7 @@ Module basFile
     ''' The name of lorveLor.exe without its extension.
     ''' </summary>
     Public Function pGetApp2RouteExecuteName() As String
-        Return System.IO.Path.GetFileNameWithoutExtension(GetType(basFile).Assembly.Location)
+        Return System.IO.Path.GetFileNameWithoutExtension(basComm.pGetAppExeName)
     End Function
 
     Public Function pGetFilePathName2FileNameNet(ByVal strPathName As String) As String
