@@ -868,7 +868,10 @@ Continue_ReadLine:
 
         Dim g As Graphics = Me.CreateGraphics() 'Graphicsオブジェクトの作成 
 
-        If Me.mbolGridEventsIni Then Exit Sub
+        If Me.mbolGridEventsIni Then
+            g.Dispose()
+            Exit Sub
+        End If
         mbolGridEventsIni = True
         pDoevents()
 
@@ -982,6 +985,7 @@ Continue_ReadLine:
 
         '固定列の選定
         Me.objGrid.Columns(2).Frozen = True
+        g.Dispose()
 
         '描画(DoEvents) 
         pDoevents()
@@ -1060,6 +1064,7 @@ Continue_ReadLine:
             End If
 
             For intGo = 0 To strFileNameFull.Count - 1
+                info = New minfRow
                 info.strFileFull = strFileNameFull(intGo)
 
 
@@ -1127,7 +1132,8 @@ Continue_ReadLine:
 
 
                 Catch ex As Exception
-
+                    If Not srFile Is Nothing Then srFile.Close()
+                    GoTo Continue_Next
                 End Try
 
                 If Not bolExistsFile Then GoTo Exit_Sub
@@ -1324,7 +1330,7 @@ Exit_Sub:
             End If
         Else
             bolReName = True
-            strFileNameFullBackUP = "bk_" & strFileNameFull
+            strFileNameFullBackUP = basFile.pAdd_PathFileNet(strPathBase, "bk_" & pGetFilePathName2FileNameNet(strFileNameFull))
             basFile.pFileDelete(strFileNameFullBackUP, "")
             basFile.pFileRename(strFileNameFull, strFileNameFullBackUP, False)
         End If
