@@ -165,7 +165,6 @@ Public Class frmMain
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub
 
         Dim objSizeNow As System.Drawing.Size = Me.ClientSize
-        Dim lngX As Integer = 0
 
         Dim intM As Integer = panEdit.Left
 
@@ -611,8 +610,6 @@ Exit_Sub:
 
             Dim intResult As Integer = MsgBoxResult.No
 
-            Dim strFileNameFull As String = ""
-
             strMsg = pIn2String(objGrid(COL_HOST_NM, objGrid.CurrentCell.RowIndex).Value)
             strMsg &= Chr(&HD) + Chr(&HA) & " Delete Row"
             intResult = MessageBox.Show(Me, strMsg, "Check", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
@@ -671,7 +668,7 @@ Exit_Sub:
                 End If
 
                 Try
-                    Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(strFullName, strIpAddress)
+                    System.Diagnostics.Process.Start(strFullName, strIpAddress)
                 Catch ex As Exception
                 End Try
 
@@ -745,7 +742,6 @@ Exit_Sub:
         Dim strData As String = ""
         Dim inti As Integer = 0
 
-        Dim dblNumber As Double = 0
         Dim strKey As String = ""
         Dim strValue As String = ""
         Dim dblValue As Double = 0
@@ -853,12 +849,9 @@ Continue_ReadLine:
 
 
         Dim intFontSize As Integer = COL_FILE_FULL
-        Dim bolDebug As Boolean = False
-        Dim strFont As String = ""
 
 
         '変数定義
-        Dim cellStyle As DataGridViewCellStyle
         Dim pintW As String = pgcW
 
 
@@ -1000,7 +993,6 @@ Continue_ReadLine:
     Private Function HostInfoGetList(bolAddWherePlace As Boolean) As basComm.eGetSave
         Dim eR As basComm.eRetCode = eRetCode.failed
         Dim intY As Integer = 0
-        Dim strWork As String = ""
         Dim strPathBase As String = pGetPathAppPathSetting()
 
         Dim strFileNameFull() As String = Nothing
@@ -1016,19 +1008,13 @@ Continue_ReadLine:
         Dim strValue As String = ""
 
         Dim bolValue As Boolean = False
-        Dim intWork As Integer = 0
 
-
-        Dim DataArray() As String
-        Dim strIpaddress As String = ""
-        Dim strIpAddress3 As String = ""
         Dim strIpAddress3Work() As String = Nothing
 
         Dim intKUGI As Integer = Len(mKEY_KUGI)
 
         Dim bolChek As Boolean = False
 
-        Dim objPlace As String() = Nothing
         Dim colPlace As New List(Of String)
         Dim colIp3 As New List(Of String)
 
@@ -1290,7 +1276,6 @@ Exit_Sub:
     Private Function HostInfoSave() As basComm.eRetCode
         Dim eR As basComm.eRetCode = eRetCode.failed
         Dim strPathBase As String = pGetPathAppPathSetting()
-        Dim strWork As String = ""
 
         Dim strKeyDate As String = Now.ToString("yyyyMMddHHmmss")
         Dim strFileNameNewData As String = mFileKeyName & "_" & strKeyDate & ".txt"
@@ -1600,8 +1585,6 @@ Exit_Sub:
         Dim strParam As String = "/admin /v:" & strIpAddress & " /prompt "
         Dim strCmdKey As String = ""
 
-        Dim objProcess As System.Diagnostics.Process
-
         If bolRDPConnect Then
             strTypeVNC = ""
         Else
@@ -1621,7 +1604,7 @@ Exit_Sub:
             '別のアプリを立ち上げる
             Try
 
-                Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(strFileFullVNC, strIpAddress)
+                System.Diagnostics.Process.Start(strFileFullVNC, strIpAddress)
             Catch ex As Exception
             End Try
 
@@ -1663,7 +1646,7 @@ Exit_Sub:
                         pRuncmd(strCmdKey)
                     End If
 
-                    Dim p As System.Diagnostics.Process = System.Diagnostics.Process.Start(strAppName, strParam)
+                    System.Diagnostics.Process.Start(strAppName, strParam)
                 Catch ex As Exception
                 End Try
 
