@@ -611,7 +611,7 @@ Exit_Sub:
             Dim intResult As Integer = MsgBoxResult.No
 
             strMsg = pIn2String(objGrid(COL_HOST_NM, objGrid.CurrentCell.RowIndex).Value)
-            strMsg &= Chr(&HD) + Chr(&HA) & " Delete Row"
+            strMsg &= vbCrLf & " Delete Row"
             intResult = MessageBox.Show(Me, strMsg, "Check", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If intResult = MsgBoxResult.No Then
                 Exit Sub
@@ -711,7 +711,7 @@ Exit_Sub:
 
         Catch ex As Exception
             strMessage = "ChkFrom. Error "
-            strMessage &= Chr(&HD) + Chr(&HA) & " " & ex.Message
+            strMessage &= vbCrLf & " " & ex.Message
 
             bolError = True
         End Try
@@ -848,7 +848,7 @@ Continue_ReadLine:
         Const pgcW As String = "W"
 
 
-        Dim intFontSize As Integer = COL_FILE_FULL
+        Dim intFontSize As Integer = 10
 
 
         '変数定義
@@ -977,7 +977,7 @@ Continue_ReadLine:
         Next
 
         '固定列の選定
-        Me.objGrid.Columns(2).Frozen = True
+        Me.objGrid.Columns(COL_HOST_NM).Frozen = True
         g.Dispose()
 
         '描画(DoEvents) 
@@ -1383,7 +1383,7 @@ Exit_Sub:
             Dim strMsg As String
 
             strMsg = "HostInfoSave.Error "
-            strMsg &= Chr(&HD) + Chr(&HA) & " " & ex.Message
+            strMsg &= vbCrLf & " " & ex.Message
             MessageBox.Show(Me, strMsg, "Check", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             bolError = True
