@@ -990,7 +990,7 @@ Continue_ReadLine:
 
 #Region "データ取得"
 
-    Private Function HostInfoGetList(bolAddWherePlace As Boolean) As basComm.eGetSave
+    Private Function HostInfoGetList(bolAddWherePlace As Boolean) As basComm.eRetCode
         Dim eR As basComm.eRetCode = eRetCode.failed
         Dim intY As Integer = 0
         Dim strPathBase As String = pGetPathAppPathSetting()
@@ -1242,7 +1242,7 @@ Continue_Next:
 
                     End Select
 
-                    Me.objGrid.AutoResizeColumn(objGrid.Columns(col.Index).Index(), System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells)
+                    Me.objGrid.AutoResizeColumn(col.Index, System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells)
 
                     col.Width += 20
 
@@ -1265,7 +1265,7 @@ Continue_Next:
 Exit_Sub:
         pControlRedrawOn(objGrid)
 
-        Return CType(eR, basComm.eGetSave)
+        Return eR
 
     End Function
 
