@@ -852,7 +852,7 @@ Continue_ReadLine:
 
 
         '変数定義
-        Dim pintW As String = pgcW
+        Dim strW As String = pgcW
 
 
         If intFontSize = 0 Then
@@ -921,55 +921,55 @@ Continue_ReadLine:
             col.AutoSizeMode = DataGridViewAutoSizeColumnMode.NotSet
             col.SortMode = DataGridViewColumnSortMode.Automatic
 
-            pintW = objGrid.Columns(col.Index).HeaderCell.Value & "あ"
+            strW = objGrid.Columns(col.Index).HeaderCell.Value & "あ"
             '表示領域とフォントのオブジェクトを渡してあげる 
-            col.Width = g.MeasureString(pintW, Me.Font).Width
+            col.Width = g.MeasureString(strW, Me.Font).Width
             '縦位置調整 
             Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
             '最初にメニュー名で列幅を設定する場合はここから追加設定する 
             Select Case col.Index
                 Case COL_NO
-                    col.Width = g.MeasureString(pintW, Me.Font).Width * 1
+                    col.Width = g.MeasureString(strW, Me.Font).Width * 1
                     Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 Case COL_PLACE_NM
-                    col.Width = g.MeasureString(pintW, Me.Font).Width * 5
+                    col.Width = g.MeasureString(strW, Me.Font).Width * 5
                     Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
                 Case COL_HOST_NM
-                    col.Width = g.MeasureString(pintW, Me.Font).Width * 2
+                    col.Width = g.MeasureString(strW, Me.Font).Width * 2
                     Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
                 Case COL_TYPE_VNC
-                    col.Width = g.MeasureString(pintW, Me.Font).Width * 1
+                    col.Width = g.MeasureString(strW, Me.Font).Width * 1
                     col.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
                     Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 Case COL_IPADDRESS
-                    col.Width = g.MeasureString(pintW, Me.Font).Width * 2
+                    col.Width = g.MeasureString(strW, Me.Font).Width * 2
                     Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
                 Case COL_USER
-                    col.Width = g.MeasureString(pintW, Me.Font).Width * 2
+                    col.Width = g.MeasureString(strW, Me.Font).Width * 2
                     Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
                 Case COL_SCREEN_W, COL_SCREEN_H
-                    col.Width = g.MeasureString(pintW, Me.Font).Width * 2
+                    col.Width = g.MeasureString(strW, Me.Font).Width * 2
                     Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 Case COL_COLOR
                     col.Visible = pbolDebugMode
-                    col.Width = g.MeasureString(pintW, Me.Font).Width * 2
+                    col.Width = g.MeasureString(strW, Me.Font).Width * 2
                     Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 Case COL_PASSWORD, COL_FILE_FULL, COL_MODE_COPY
                     col.Visible = pbolDebugMode
-                    col.Width = g.MeasureString(pintW, Me.Font).Width * 2
+                    col.Width = g.MeasureString(strW, Me.Font).Width * 2
                     Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
                 Case COL_FILE_NM
                     col.Visible = pbolDebugMode
-                    col.Width = g.MeasureString(pintW, Me.Font).Width * 3
+                    col.Width = g.MeasureString(strW, Me.Font).Width * 3
                     Me.objGrid.Columns(col.Index).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
 
             End Select
